@@ -1,0 +1,36 @@
+Imports System.Reflection
+
+' Plays Form1 as a person does: shows it, clicks the board, presses keys and lets the end
+' animation run out. Clicks, keys and timer ticks go through the controls' own On... methods, so
+' the game's Handles clauses receive them as they would from the window.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Friend Module Player
+    Function StartGame() As Form1
+        Dim f As New Form1()
+        f.Show()
+        f.Refresh()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Sub Raise(target As Object, name As String, args As EventArgs)
+        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {args})
+    End Sub
+
+    Sub ClickBoard(f As Form1)
+        Raise(f.PictureBox1, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Sub Press(f As Form1, ParamArray keys() As Keys)
+        For Each k In keys
+            Raise(f, "OnKeyDown", New KeyEventArgs(k))
+        Next
+    End Sub
+
+    Sub EndAnimation(f As Form1)
+        Do While f.Timer1.Enabled
+            Raise(f.Timer1, "OnTick", EventArgs.Empty)
+        Loop
+    End Sub
+End Module
