@@ -556,8 +556,9 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
 
 End Sub
 Private Sub drawsquareD()
-    ' Rolling past column 1 or row 1 ends the game before the image or cell lookup is done.
-    If pi < 1 Or pj < 1 Then
+    ' Rolling past column 1 or row 1, or past column 16 or row 10, ends the game before the image
+    ' or cell lookup is done.
+    If pi < 1 Or pj < 1 Or pi > 16 Or pj > 10 Then
         game_loss()
         Exit Sub
     End If

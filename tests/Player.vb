@@ -6,11 +6,27 @@ Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Friend Module Player
+    Public Const Won As String = " Good Job. Congratulation ! "
+    Public Const Lost As String = " Sorry !   You loss the game.  "
+
     Function StartGame() As Form1
         Dim f As New Form1()
         f.Show()
         f.Refresh()
         Application.DoEvents()
+        Return f
+    End Function
+
+    ' Loads Level 1 with a click, then skips ahead with F2 as a player does.
+    Function StartLevel(level As Integer) As Form1
+        Dim f = StartGame()
+        ClickBoard(f)
+        For n = 2 To level
+            Press(f, Keys.F2)
+            EndAnimation(f)
+            ClickBoard(f)
+        Next
+        Assert.Equal("Level " & level, f.Label2.Text)
         Return f
     End Function
 
@@ -25,6 +41,13 @@ Friend Module Player
     Sub Press(f As Form1, ParamArray keys() As Keys)
         For Each k In keys
             Raise(f, "OnKeyDown", New KeyEventArgs(k))
+        Next
+    End Sub
+
+    ' Rolls the bar with the arrow keys: L, R, U and D, one letter a key.
+    Sub Roll(f As Form1, moves As String)
+        For Each m In moves
+            Press(f, {Keys.Left, Keys.Right, Keys.Up, Keys.Down}("LRUD".IndexOf(m)))
         Next
     End Sub
 
