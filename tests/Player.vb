@@ -23,8 +23,7 @@ Friend Module Player
         ClickBoard(f)
         For n = 2 To level
             Press(f, Keys.F2)
-            EndAnimation(f)
-            ClickBoard(f)
+            ClickAfterAnimation(f)
         Next
         Assert.Equal("Level " & level, f.Label2.Text)
         Return f
@@ -36,6 +35,10 @@ Friend Module Player
 
     Sub ClickBoard(f As Form1)
         Raise(f.PictureBox1, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Sub ClickRules(f As Form1)
+        Raise(f.Label1, "OnClick", EventArgs.Empty)
     End Sub
 
     Sub Press(f As Form1, ParamArray keys() As Keys)
@@ -55,5 +58,11 @@ Friend Module Player
         Do While f.Timer1.Enabled
             Raise(f.Timer1, "OnTick", EventArgs.Empty)
         Loop
+    End Sub
+
+    ' The next click once the end animation has run out.
+    Sub ClickAfterAnimation(f As Form1)
+        EndAnimation(f)
+        ClickBoard(f)
     End Sub
 End Module
