@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Plays Form1 as a person does: shows it, clicks the board, presses keys and lets the end
 ' animation run out. Clicks, keys and timer ticks go through the controls' own On... methods, so
 ' the game's Handles clauses receive them as they would from the window.
