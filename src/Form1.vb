@@ -792,6 +792,7 @@ Private Sub timer1_tick(sender As Object, e As EventArgs) Handles Timer1.Tick
             g2.DrawLine(Pens.Black, 94, 151 - downj, 94 + xshift, 151 - yshift - downj)
             bmp2.MakeTransparent(Color.Black)
         End If
+        g2.Dispose()
         If downj > 150 Then
             downj = 0
             Timer1.Enabled = False
