@@ -129,11 +129,11 @@ Dim started As Boolean = False
             ' The offsets come from angl (0.2618 rad, about 15 degrees) and anglD (0.5236 rad,
             ' about 30 degrees). They must be set before the first level is drawn, because the
             ' loader and all movement use them.
-            yshift = sinx(angl) * oneunit
-            xshift = cosx(angl) * oneunit
+            yshift = Math.Sin(angl) * oneunit
+            xshift = Math.Cos(angl) * oneunit
 
-            yshiftD = sinx(anglD) * oneunit
-            xshiftD = cosx(anglD) * oneunit
+            yshiftD = Math.Sin(anglD) * oneunit
+            xshiftD = Math.Cos(anglD) * oneunit
 
             Label2.Text = " 滑鼠點一下  往下一關遊戲 "
         End If
@@ -596,12 +596,6 @@ jump:
     If vert = 2 Then check_fulfill()
     check_react()
 End Sub
-Public Function sinx(ByVal x) As Double
-        Return Math.Sin(x)
-End Function
-Public Function cosx(ByVal x) As Double
-        Return Math.Cos(x)
-End Function
 
 Private Sub check_fulfill()
         ' Winning needs the upright bar on the goal cell and the bar not split.
