@@ -234,9 +234,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
     If separated = True Then
     Else
         Select Case a
-            ' Key codes: 112 is F1, 113 is F2, 37 is Left, 38 is Up, 39 is Right, 40 is Down and
-            ' 32 is Space.
-            Case 112
+            Case Keys.F1
                 game_level = game_level - 1
                 If game_level < 1 Then game_level = 34
                 ' Setting gameloss stops PictureBox1_Click from advancing the level again. The end
@@ -244,12 +242,12 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
                 ' back to 34.
                 gameloss = True
                 game_loss()
-            Case 113
+            Case Keys.F2
                 game_level = game_level + 1
                 If game_level > 34 Then game_level = 1
                 gameloss = True
                 game_loss()
-            Case 37
+            Case Keys.Left
                 Select Case woodstyle
                     Case 1
                         basex = basex - xshift
@@ -284,7 +282,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
                 ' anchor 3. A lying bar on 5 and 6 stands up on 4.
                 pi = pi - 1
                 drawsquareD()
-            Case 39
+            Case Keys.Right
                 Select Case woodstyle 'right
                     Case 1
                         basex = basex + xshift
@@ -318,7 +316,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
                 ' applies. A lying bar on 5 and 6 stands on 7, which is why case 3 adds one more.
                 pi = pi + 1
                 drawsquareD()
-        Case 38
+        Case Keys.Up
             Select Case woodstyle
                 Case 1
                     basex = basex - xshiftD * 2
@@ -350,7 +348,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
             ' in case 1. An upright bar on 5 falls onto rows 3 and 4 with anchor 4.
             pj = pj - 1
             drawsquareD()
-        Case 40
+        Case Keys.Down
                 Select Case woodstyle
                    Case 1
                     basex = basex + xshiftD
@@ -397,7 +395,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
         hori = 1
         deep = 1
         Select Case a
-            Case 32
+            Case Keys.Space
                 If separated = False Then Exit Sub
                 ' The swap is refused on levels 24, 25 and 26.
                 If game_level > 23 And game_level < 27 Then Exit Sub
@@ -420,7 +418,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
                 PictureBox2.Location = New Point((pj - 1) * xshiftD + (pi - 1) * xshift + 33, (pj - 1) * yshiftD - (pi - 1) * yshift + 296)
                 PictureBox2.Parent = PictureBox1
 
-            Case 37
+            Case Keys.Left
                 basex = basex - xshift
                 basey = basey + yshift
                 pi = pi - 1
@@ -455,7 +453,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
                     End If
                 End If
 
-            Case 39
+            Case Keys.Right
                 basex = basex + xshift
                 basey = basey - yshift
                 pi = pi + 1
@@ -485,7 +483,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
                     End If
                 End If
 
-            Case 38
+            Case Keys.Up
                 basex = basex - xshiftD
                 basey = basey - yshiftD
                 pj = pj - 1
@@ -515,7 +513,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
                     End If
                 End If
 
-            Case 40
+            Case Keys.Down
                 basex = basex + xshiftD
                 basey = basey + yshiftD
                 pj = pj + 1
