@@ -29,7 +29,7 @@ Public Class Form1
  ''' tempi is shared scratch. The level loader, check_react, getbmpB, the switch routines and the
  ''' space swap all write it. A value put there cannot be relied on across any of these calls.
  ''' </summary>
- Dim a, woodstyle As Integer
+ Dim keycode, woodstyle As Integer
  Dim i, tempi, pi2, pj2, kkk As Integer
 Dim deep As Integer = 1
 Dim vert As Integer = 2
@@ -225,7 +225,7 @@ End Sub
 Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
     If started = False Then Exit Sub
     If gameloss = True Then Exit Sub
-    a = e.KeyCode
+    keycode = e.KeyCode
     ' woodstyle follows whichever flag is 2, checked in the order deep, vert, hori. When more than
     ' one is 2, the later check wins.
     If deep = 2 Then woodstyle = 1
@@ -233,7 +233,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
     If hori = 2 Then woodstyle = 3
     If separated = True Then
     Else
-        Select Case a
+        Select Case keycode
             Case Keys.F1
                 game_level = game_level - 1
                 If game_level < 1 Then game_level = 34
@@ -394,7 +394,7 @@ Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDow
         vert = 1
         hori = 1
         deep = 1
-        Select Case a
+        Select Case keycode
             Case Keys.Space
                 If separated = False Then Exit Sub
                 ' The swap is refused on levels 24, 25 and 26.
@@ -1339,9 +1339,9 @@ Private Sub separate()
     hori = 1
     vert = 1
     ' Clearing the key code matters here. separate is reached from drawsquareD inside KeyDown's
-    ' unsplit branch, and KeyDown then falls into its split branch in the same call. With a = 0 no
-    ' case there matches, so that pass only adds a step and draws the cubes at their new cells.
-    a = 0
+    ' unsplit branch, and KeyDown then falls into its split branch in the same call. With keycode 0,
+    ' no case there matches, so that pass only adds a step and draws the cubes at their new cells.
+    keycode = 0
     separated = True
     For i = 1 To 5
         ' The first triple whose split cell matches the bar's cell is used. If none matches, pi
